@@ -1,17 +1,15 @@
 ' Drives frmEncrypt as the program makes and shows it; one class, so xunit runs these one at a time.
 Public Class FormTests
 
-    Private MessageTitles As New List(Of String)
+    Private ClosedTitles As New List(Of String)
 
-    ' Closes each message box the form opens, keeping its title.
-    Private Function StartMessageCloser() As Timer
+    ' Closes each open form that closes(form) picks, keeping its title.
+    Private Function StartCloser(closes As Func(Of Form, Boolean)) As Timer
         Dim closer As New Timer With {.Interval = 100}
         AddHandler closer.Tick, Sub()
-                                    For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If Not TypeOf box Is Encrypt.frmEncrypt Then
-                                            MessageTitles.Add(box.Text)
-                                            box.Close()
-                                        End If
+                                    For Each form As Form In Application.OpenForms.Cast(Of Form).Where(closes).ToList()
+                                        ClosedTitles.Add(form.Text)
+                                        form.Close()
                                     Next
                                 End Sub
         closer.Start()
@@ -27,7 +25,7 @@ Public Class FormTests
             form.Controls("txtData").Text = expiryDate
             form.Controls("txtCode").Text = securityCode
             AddHandler form.Controls("txtOut").TextChanged, Sub(sender, e) shown.Add(CType(sender, TextBox).Text)
-            Using closer As Timer = StartMessageCloser()
+            Using closer As Timer = StartCloser(Function(open) Not TypeOf open Is Encrypt.frmEncrypt)
                 CType(form.Controls("btnEncrypt"), Button).PerformClick()
             End Using
         End Using
@@ -36,25 +34,17 @@ Public Class FormTests
 
     <Fact>
     Public Sub StartOpensFormTitledByItsLoadHandler()
-        Dim title As String = Nothing
-        Using closer As New Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                            title = form.Text
-                                            form.Close()
-                                        Next
-                                    End Sub
-            closer.Start()
+        Using closer As Timer = StartCloser(Function(open) True)
             GetType(Encrypt.frmEncrypt).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
         End Using
-        Assert.Equal("Credit Card Encryption for Oblavio, Inc.", title)
+        Assert.Equal({"Credit Card Encryption for Oblavio, Inc."}, ClosedTitles)
     End Sub
 
     <Fact>
     Public Sub EncryptShowsPleaseWaitThenTheCode()
         Assert.Equal({"Please Wait", "777776777777041777774037444445444444547444444554"},
                      Encrypt("4111 1111 1111 1111", "12/09", "123"))
-        Assert.Empty(MessageTitles)
+        Assert.Empty(ClosedTitles)
     End Sub
 
     <Fact>
@@ -62,13 +52,13 @@ Public Class FormTests
         Assert.Equal("006233580847041744496037555655665644547444455554",
                      Encrypt("3782 822463 10005", "1209", "1234").Last())
         Assert.Empty(Encrypt("3782 822463 10005", "1209", "123"))
-        Assert.Equal({"Encrypt"}, MessageTitles)
+        Assert.Equal({"Encrypt"}, ClosedTitles)
     End Sub
 
     <Fact>
     Public Sub EmptyCardNumberEndsInEmptyCode()
         Assert.Equal({"Please Wait", ""}, Encrypt("", "12/09", "123"))
-        Assert.Empty(MessageTitles)
+        Assert.Empty(ClosedTitles)
     End Sub
 
     <Theory>
@@ -76,6 +66,6 @@ Public Class FormTests
     <InlineData("4111 1111 1111 1111", "1/09", "123")>
     Public Sub CheckedMistakeShowsMessageBoxAndLeavesCodeEmpty(cardNumber As String, expiryDate As String, securityCode As String)
         Assert.Empty(Encrypt(cardNumber, expiryDate, securityCode))
-        Assert.Equal({"Encrypt"}, MessageTitles)
+        Assert.Equal({"Encrypt"}, ClosedTitles)
     End Sub
 End Class
