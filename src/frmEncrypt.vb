@@ -171,6 +171,9 @@ Public Class frmEncrypt
                 strRandom = strRandom & Mid$(L23, StringCount, 1)
                 strRandom = strRandom & Mid$(L21, StringCount, 1)
             Next
+        Else
+            MessageBox.Show("Invalid card number or date.", "Encrypt", MessageBoxButtons.OK)
+            Exit Sub
         End If
 
         btnEncrypt.Enabled = False

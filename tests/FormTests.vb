@@ -55,13 +55,8 @@ Public Class FormTests
         Assert.Equal({"Encrypt"}, ClosedTitles)
     End Sub
 
-    <Fact>
-    Public Sub EmptyCardNumberEndsInEmptyCode()
-        Assert.Equal({"Please Wait", ""}, Encrypt("", "12/09", "123"))
-        Assert.Empty(ClosedTitles)
-    End Sub
-
     <Theory>
+    <InlineData("", "12/09", "123")>
     <InlineData("4111 1111 1111 1111", "13/09", "123")>
     <InlineData("4111 1111 1111 1111", "1/09", "123")>
     Public Sub CheckedMistakeShowsMessageBoxAndLeavesCodeEmpty(cardNumber As String, expiryDate As String, securityCode As String)
