@@ -8,7 +8,7 @@ Public Class frmEncrypt
         Dim strOut As String
 
         Dim strCCNumber As String
-        Dim strSecurityCode As String
+        Dim strExpirationDate As String
 
         Dim StringCount As Short
         Dim strRandom As String = ""
@@ -43,11 +43,11 @@ Public Class frmEncrypt
             Dim L24 As String
 
             Dim Key As Short
-            Dim MS As String
+            Dim strSecurityCode As String
 
             strCCNumber = ""
+            strExpirationDate = ""
             strSecurityCode = ""
-            MS = ""
             strOut = ""
 
             ' input variables
@@ -99,20 +99,20 @@ Public Class frmEncrypt
 
             For i = 1 To strData.Length
                 If Asc(Mid(strData, i, 1)) >= Asc("0") And Asc(Mid(strData, i, 1)) <= Asc("9") Then
-                    strSecurityCode = strSecurityCode & Microsoft.VisualBasic.Mid$(strData, i, 1)
+                    strExpirationDate = strExpirationDate & Microsoft.VisualBasic.Mid$(strData, i, 1)
                 End If
             Next
 
             For i = 1 To strCode.Length
                 If Asc(Mid$(strCode, i, 1)) >= Asc("0") And Asc(Mid$(strCode, i, 1)) <= Asc("9") Then
-                    MS = MS + Microsoft.VisualBasic.Mid$(strCode, i, 1)
+                    strSecurityCode = strSecurityCode + Microsoft.VisualBasic.Mid$(strCode, i, 1)
                 End If
             Next
-            If MS.Length = 3 Then
-                MS = MS & "0"
+            If strSecurityCode.Length = 3 Then
+                strSecurityCode = strSecurityCode & "0"
             End If
 
-            strOut = strCCNumber & strSecurityCode & MS
+            strOut = strCCNumber & strExpirationDate & strSecurityCode
             Key = 3
             Try
 
