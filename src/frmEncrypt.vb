@@ -99,13 +99,13 @@ Public Class frmEncrypt
 
             For i = 1 To strData.Length
                 If Asc(Mid(strData, i, 1)) >= Asc("0") And Asc(Mid(strData, i, 1)) <= Asc("9") Then
-                    strExpirationDate = strExpirationDate & Microsoft.VisualBasic.Mid$(strData, i, 1)
+                    strExpirationDate = strExpirationDate & Mid$(strData, i, 1)
                 End If
             Next
 
             For i = 1 To strCode.Length
                 If Asc(Mid$(strCode, i, 1)) >= Asc("0") And Asc(Mid$(strCode, i, 1)) <= Asc("9") Then
-                    strSecurityCode = strSecurityCode + Microsoft.VisualBasic.Mid$(strCode, i, 1)
+                    strSecurityCode = strSecurityCode + Mid$(strCode, i, 1)
                 End If
             Next
             If strSecurityCode.Length = 3 Then
