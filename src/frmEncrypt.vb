@@ -185,8 +185,8 @@ Public Class frmEncrypt
 
     End Sub
 
-    Sub WAIT(ByVal sngMilliSeconds As Integer)
-        System.Threading.Thread.Sleep(sngMilliSeconds)
+    Sub WAIT(ByVal intMilliSeconds As Integer)
+        System.Threading.Thread.Sleep(intMilliSeconds)
     End Sub
 
     Private Sub frmEncrypt_Load(sender As Object, e As EventArgs) Handles MyBase.Load
